@@ -1,0 +1,3 @@
+Partial Public Class admin_securitygroups_addmember
+
+End Class
