@@ -1,4 +1,4 @@
-<%@ Page Language="vb" AutoEventWireup="false" CodeFile="addmember.aspx.vb" Inherits="admin_securitygroups_addmember" %>
+<%@ Page Language="vb" AutoEventWireup="false" CodeBehind="addmember.aspx.vb" Inherits="admin_securitygroups_addmember" %>
 
 <%@ Register Assembly="Telerik.Web.UI" Namespace="Telerik.Web.UI" TagPrefix="telerik" %>
 

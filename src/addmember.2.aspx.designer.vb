@@ -1,3 +1,0 @@
-Partial Public Class admin_securitygroups_addmember
-
-End Class
