@@ -6,7 +6,7 @@ Imports System.Text.RegularExpressions
 ' a form back with its hidden fields.
 Public Class Browser
 
-    Public Shared ReadOnly SiteUrl As String = If(Environment.GetEnvironmentVariable("SITE_URL"), "http://127.0.0.1:8090/")
+    Public Shared ReadOnly SiteUrl As String = Environment.GetEnvironmentVariable("SITE_URL")
     Public Shared ReadOnly SiteDir As String = Environment.GetEnvironmentVariable("SITE_DIR")
 
     Private ReadOnly client As New HttpClient(New HttpClientHandler With {.CookieContainer = New CookieContainer}) With {.BaseAddress = New Uri(SiteUrl)}
