@@ -16,6 +16,14 @@ Public Class AddMemberTests
         Return b
     End Function
 
+    ' The page after a search for everyone and >> on the given users.
+    Private Shared Function WithNewUsers(groupID As Integer, groupName As String, ParamArray users As String()) As Browser
+        Dim b = AddMemberPage(groupID, groupName)
+        b.Press("SearchButton")
+        b.Press("AddUserButton", searchSelection:=users)
+        Return b
+    End Function
+
     <Fact>
     Public Sub OpensWithTheGroupNameStylingAndFocusedSearchBox()
         Dim b = AddMemberPage(1, "R & D")
@@ -61,18 +69,14 @@ Public Class AddMemberTests
 
     <Fact>
     Public Sub AddMovesEverySelectedResultToNewUsers()
-        Dim b = AddMemberPage(1, "Admins")
-        b.Press("SearchButton")
-        b.Press("AddUserButton", searchSelection:={"Peter Brown", "John Smith"})
+        Dim b = WithNewUsers(1, "Admins", "Peter Brown", "John Smith")
         Assert.Equal({"John Smith", "Peter Brown"}, b.Items("NewMembersListBox"))
         Assert.Equal({"Ada Admin", "Mary Jones"}, b.Items("SearchResultsListBox"))
     End Sub
 
     <Fact>
     Public Sub RemoveMovesSelectedNewUsersBack()
-        Dim b = AddMemberPage(1, "Admins")
-        b.Press("SearchButton")
-        b.Press("AddUserButton", searchSelection:={"Ada Admin", "John Smith", "Mary Jones"})
+        Dim b = WithNewUsers(1, "Admins", "Ada Admin", "John Smith", "Mary Jones")
         b.Press("RemoveUserButton", newSelection:={"Ada Admin", "Mary Jones"})
         Assert.Equal({"John Smith"}, b.Items("NewMembersListBox"))
         Assert.Equal({"Ada Admin", "Mary Jones", "Peter Brown"}, b.Items("SearchResultsListBox"))
@@ -80,9 +84,7 @@ Public Class AddMemberTests
 
     <Fact>
     Public Sub SaveAddsEveryNewUserToTheGroupWithAuditLines()
-        Dim b = AddMemberPage(2, "Save Group")
-        b.Press("SearchButton")
-        b.Press("AddUserButton", searchSelection:={"Mary Jones", "Peter Brown"})
+        Dim b = WithNewUsers(2, "Save Group", "Mary Jones", "Peter Brown")
         b.Press("SaveButton")
         Assert.Equal("/viewmembers.aspx", b.Url.AbsolutePath)
         Assert.Contains("<li>mjones</li>", b.Html)
@@ -95,10 +97,7 @@ Public Class AddMemberTests
     <Fact>
     Public Sub SavingAMemberAgainAddsNoSecondRowOrAuditLine()
         For i As Integer = 1 To 2
-            Dim b = AddMemberPage(3, "Twice Group")
-            b.Press("SearchButton", "smith")
-            b.Press("AddUserButton", "smith", {"John Smith"})
-            b.Press("SaveButton")
+            WithNewUsers(3, "Twice Group", "John Smith").Press("SaveButton")
         Next
         Assert.Single(SavedRows("SecurityGroupMembers", "SecurityGroupID", "3"))
         Assert.Single(SavedRows("Auditing", "Description", "'Twice Group'"))
@@ -106,9 +105,7 @@ Public Class AddMemberTests
 
     <Fact>
     Public Sub CancelReturnsAndSavesNothing()
-        Dim b = AddMemberPage(4, "Cancel Group")
-        b.Press("SearchButton")
-        b.Press("AddUserButton", searchSelection:={"John Smith"})
+        Dim b = WithNewUsers(4, "Cancel Group", "John Smith")
         b.Press("CancelButton")
         Assert.Equal("/viewmembers.aspx", b.Url.AbsolutePath)
         Assert.Empty(SavedRows("SecurityGroupMembers", "SecurityGroupID", "4"))
