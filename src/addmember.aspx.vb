@@ -13,17 +13,17 @@ Partial Class admin_securitygroups_addmember
 
     Protected Sub Page_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
 
+        ' These checks run on every request, postbacks included.
+        Passwordstate.Common.QuerySessionStatus(Page.Request.Url.AbsolutePath)
+        litHead.Text = System.Environment.NewLine + Passwordstate.Common.ReturnCSSStyling()
+
+        If Not Passwordstate.SecurityAdmin.QueryIfSecurityAdminRole("PS Security Groups") Then
+            ' Passing True ends the response, so nothing after this line runs for users
+            ' without the role.
+            Response.Redirect("/error/nonsecurityadmin.aspx", True)
+        End If
+
         If Page.IsPostBack = False Then
-
-            ' These checks run only on the first request, not on postbacks.
-            Passwordstate.Common.QuerySessionStatus(Page.Request.Url.AbsolutePath)
-            litHead.Text = System.Environment.NewLine + Passwordstate.Common.ReturnCSSStyling()
-
-            If Not Passwordstate.SecurityAdmin.QueryIfSecurityAdminRole("PS Security Groups") Then
-                ' Passing True ends the response, so nothing after this line runs for users
-                ' without the role.
-                Response.Redirect("/error/nonsecurityadmin.aspx", True)
-            End If
 
             SearchTextBox.Text = "*"
             SearchTextBox.Focus()
@@ -65,11 +65,11 @@ Partial Class admin_securitygroups_addmember
             If data.Rows.Count = 0 Then
             Else
                 For Each r As DataRow In data.Rows
-                    FoundRecords = True
 
                     ' Only users whose SiteID matches the administrator's session SiteID are
                     ' listed. Rows from other sites are skipped silently.
                     If r("SiteID").ToString() = Session("SiteID") Then
+                        FoundRecords = True
 
                         ' Save later reads Text as the display name and Value as the UserID.
                         Dim AddedListBoxItem As New Telerik.Web.UI.RadListBoxItem(r("FirstName").ToString + " " + r("Surname").ToString, r("UserID").ToString)
@@ -84,8 +84,8 @@ Partial Class admin_securitygroups_addmember
 
             data.Dispose()
 
-            ' FoundRecords is set for any returned row, even one from another site, so this
-            ' message shows only when the search returns no rows at all.
+            ' FoundRecords is set only for listed rows, so this message shows whenever the
+            ' search lists no one.
             If Not FoundRecords Then StatusLabel.Text = "Status: No user details found"
 
         End If

@@ -41,6 +41,16 @@ Public Class AddMemberTests
         Dim b = Browser.SignedIn("jsmith", 1, "Admins")
         b.Open("addmember.aspx")
         Assert.Equal("/error/nonsecurityadmin.aspx", b.Url.AbsolutePath)
+        ' A postback of an administrator's page is refused the same way, and saves nothing.
+        Dim page = WithNewUsers(5, "Refused Group", "John Smith")
+        visitor.Html = page.Html : visitor.Url = page.Url
+        visitor.Press("SaveButton")
+        Assert.Equal("/logon.aspx", visitor.Url.AbsolutePath)
+        b.Open("viewmembers.aspx?SecurityGroupID=5&SecurityGroupName=Refused%20Group")
+        b.Html = page.Html : b.Url = page.Url
+        b.Press("SaveButton")
+        Assert.Equal("/error/nonsecurityadmin.aspx", b.Url.AbsolutePath)
+        Assert.Empty(SavedRows("SecurityGroupMembers", "SecurityGroupID", "5"))
     End Sub
 
     <Fact>
@@ -56,13 +66,13 @@ Public Class AddMemberTests
         Dim b = AddMemberPage(1, "Admins")
         b.Press("SearchButton", "JO")
         Assert.Equal({"John Smith", "Mary Jones"}, b.Items("SearchResultsListBox"))
-        ' A user of another site is found but not listed, so no status is set.
+        ' A user of another site is found but not listed, so no one is found.
         b.Press("SearchButton", "lee")
         Assert.Empty(b.Items("SearchResultsListBox"))
-        Assert.Equal("Status: ", b.Status())
-        ' The only match is a disabled account, so nothing is found at all.
-        b.Press("SearchButton", "davis")
         Assert.Equal("Status: No user details found", b.Status())
+        ' The only match is a disabled account.
+        b.Press("SearchButton", "davis")
+        Assert.Empty(b.Items("SearchResultsListBox"))
         b.Press("SearchButton", "")
         Assert.Empty(b.Items("SearchResultsListBox"))
     End Sub
