@@ -48,7 +48,6 @@ Partial Class admin_securitygroups_addmember
         ' An empty box runs no search and sets no status.
         If SearchTextBox.Text <> "" Then
 
-            Dim sqlCriteria As String = ""
             Dim searchText As String = ""
             Dim data As New DataTable
             Dim FoundRecords As Boolean = False
